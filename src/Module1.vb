@@ -13,6 +13,8 @@ Module Module1
             RegKey = Registry.CurrentUser.OpenSubKey("SOFTWARE")
             RegKey2 = RegKey.OpenSubKey("BrivoLin")
             readRegStr = Trim(RegKey2.GetValue(item))
+            RegKey2.Close()
+            RegKey.Close()
         Catch ex As Exception
             readRegStr = ""
         End Try
@@ -26,6 +28,7 @@ Module Module1
             ' returns an empty string.
             RegKey = reg.OpenSubKey(KeyName)
             readRegStrFromLocalMachine = Trim(RegKey.GetValue(item))
+            RegKey.Close()
         Catch ex As Exception
             readRegStrFromLocalMachine = ""
         End Try
@@ -37,6 +40,7 @@ Module Module1
         Try
             RegKey = reg.OpenSubKey(KeyName) '不要写Registry.CurrentUser+KeyName 否则64位机上的判断是错的
             readRegStrFromCurrentUser = Trim(RegKey.GetValue(item))
+            RegKey.Close()
         Catch ex As Exception
             readRegStrFromCurrentUser = ""
         End Try
@@ -52,6 +56,8 @@ Module Module1
             ' CreateSubKey also opens an existing key, so each run replaces the previous value.
             SubKey = RegKey.CreateSubKey("BrivoLin")
             SubKey.SetValue(item, strValue)
+            SubKey.Close()
+            RegKey.Close()
         Catch ex As Exception
             MsgBox("Error:507 写注册表错误" & vbCrLf & ex.Message)
         End Try
