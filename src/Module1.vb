@@ -5,10 +5,8 @@ Module Module1
     ''' empty string.
     ''' </summary>
     Function readRegStr(ByVal item As String) As String
-        Dim reg As RegistryKey
         Dim RegKey As RegistryKey
         Dim RegKey2 As RegistryKey
-        reg = Registry.LocalMachine
         Try
             RegKey = Registry.CurrentUser.OpenSubKey("SOFTWARE")
             RegKey2 = RegKey.OpenSubKey("BrivoLin")
@@ -20,13 +18,11 @@ Module Module1
         End Try
     End Function
     Function readRegStrFromLocalMachine(ByVal KeyName As String, ByVal item As String) As String
-        Dim reg As RegistryKey
         Dim RegKey As RegistryKey
-        reg = Registry.LocalMachine
         Try
             ' A missing key makes OpenSubKey return Nothing, so GetValue throws and the catch
             ' returns an empty string.
-            RegKey = reg.OpenSubKey(KeyName)
+            RegKey = Registry.LocalMachine.OpenSubKey(KeyName)
             readRegStrFromLocalMachine = Trim(RegKey.GetValue(item))
             RegKey.Close()
         Catch ex As Exception
@@ -34,11 +30,9 @@ Module Module1
         End Try
     End Function
     Function readRegStrFromCurrentUser(ByVal KeyName As String, ByVal item As String) As String
-        Dim reg As RegistryKey
         Dim RegKey As RegistryKey
-        reg = Registry.CurrentUser
         Try
-            RegKey = reg.OpenSubKey(KeyName) '不要写Registry.CurrentUser+KeyName 否则64位机上的判断是错的
+            RegKey = Registry.CurrentUser.OpenSubKey(KeyName) '不要写Registry.CurrentUser+KeyName 否则64位机上的判断是错的
             readRegStrFromCurrentUser = Trim(RegKey.GetValue(item))
             RegKey.Close()
         Catch ex As Exception
