@@ -6,10 +6,8 @@ Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The form is invisible, so this handler does all the work and exits before anything
         ' shows.
-        Dim strrt As String
-        strrt = AskAutoCADInstalled()
         ' Written even when empty, overwriting any earlier list.
-        writeRegStr("AllACAD", strrt)
+        writeRegStr("AllACAD", AskAutoCADInstalled())
         Application.Exit()
     End Sub
 
